@@ -1,0 +1,75 @@
+using System.Security.Cryptography;
+
+namespace sydevik.bCrypto
+{
+	public class Crypto
+	{
+		// key placeholder (32 bytes)
+		private static byte[] myKey = new byte[32];
+		// IV placeholder (16 bytes)
+		private static byte[] myIV = new byte[16];
+
+		public Crypto()
+		{
+		}
+
+		public static string encrypt(string msg)
+		{
+			byte[] msgBuffer;
+			byte[] cipherBuffer;
+			string cipherText = "";
+			msgBuffer = string2bytes(msg);//kovertuje string do byte
+			RijndaelManaged aesAlg = new RijndaelManaged();
+			ICryptoTransform encryptor = aesAlg.CreateEncryptor(myKey, myIV);
+			cipherBuffer = getOutput(encryptor, msgBuffer);
+			cipherText = bytes2String(cipherBuffer);
+			return cipherText;
+
+		}
+
+		private static byte[] getOutput(ICryptoTransform tnsOperation, byte[] InputBuffer)
+		{
+			byte[] OutputBuffer;
+
+			OutputBuffer = tnsOperation.TransformFinalBlock(InputBuffer, 0, InputBuffer.Length);
+			return OutputBuffer;
+
+		}
+
+		///<summary>
+		///convert a string to byte array
+		///</summary>
+		///<param name="newMessage">any string value</param>
+		///<returns>byte array</returns>
+		///<remarks> This method will help to convert the message text to a byte array
+		///</remarks>
+		public static byte[] string2bytes(string newMessage)
+		{
+			byte[] myEncoding = new byte[newMessage.Length - 1 + 1];
+
+			for (int i = 0; i <= newMessage.Length - 1; i++)
+			{
+				myEncoding[i] = checked((byte)newMessage.ToCharArray()[i]);
+			}
+			return myEncoding;
+		}
+
+		public static string bytes2String(byte[] bytesToWrite)
+		{
+			string returnString = "";
+			for (int i = 0; i <= bytesToWrite.Length - 1; i++)
+			{
+				returnString = returnString + bytesToWrite[i].ToString();
+			}
+			return returnString;
+		}
+
+
+		public string digitalSignature(string data)
+		{
+			MD5CryptoServiceProvider md5Hasher = new MD5CryptoServiceProvider();
+			return bytes2String(md5Hasher.ComputeHash(string2bytes(data)));
+		}
+
+	}
+}

@@ -1,0 +1,215 @@
+using System;
+using System.Data;
+using System.Data.OleDb;
+using System.Text.RegularExpressions;
+using Microsoft.VisualBasic.CompilerServices;
+
+namespace sydevik.bDBServices
+{
+	public class AccessDBServices
+	{
+		protected string m_onlineDB;
+		protected string m_conStr;
+		protected int m_commandTimeout;
+		protected OleDbConnection m_globalConection;
+		protected string m_IdentityClmName;
+		private enum dbType
+		{
+			ONLINE = 0
+		}
+
+		public AccessDBServices()
+		{
+			// Nastavit hodnotu timeoutu prikazu na default - bez zmeny
+			m_commandTimeout = -1;
+		}
+
+		// Pokud timeout neni pro prikaz nastaveny, pouziva se timeout z prikazu VBServices.commandTimeout
+		public int commandTimeout
+		{
+			get
+			{
+				return m_commandTimeout;
+			}
+			set
+			{
+				m_commandTimeout = value;
+			}
+		}
+
+		public void setOnline(string _database)
+		{
+			m_onlineDB = _database;
+			m_conStr = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + _database;
+		}
+
+		public string getOnlineDB()
+		{
+			return m_onlineDB;
+		}
+
+		protected OleDbConnection newConnection()
+		{
+			OleDbConnection conn = new OleDbConnection(m_conStr);
+			conn.Open();
+			return conn;
+		}
+
+		private OleDbCommand getCommand(dbType _dbType, string _sql, int _commandTimeout = -1, OleDbParameter[] myParamArray = null)
+		{
+			OleDbConnection con = default(OleDbConnection);
+			switch (_dbType)
+			{
+				case dbType.ONLINE:
+					con = newConnection();
+					break;
+			}
+			OleDbCommand command = new OleDbCommand(cleanSQL(_sql), con);
+			if (_commandTimeout > -1)
+			{
+				// pokud neni timeout zadany primo pro prikaz, musi se pouzit globalni hodnota timeoutu
+				command.CommandTimeout = _commandTimeout;
+			}
+			else if (m_commandTimeout > -1)
+			{
+				// hodnota timeoutu se zmenila pres vlastnost commandTimeout, je treba ji zohlednit
+				command.CommandTimeout = m_commandTimeout;
+			}
+			if ((myParamArray != null))
+			{
+				foreach (OleDbParameter myParam in myParamArray)
+				{
+					command.Parameters.Add(myParam);
+				}
+			}
+			return command;
+		}
+
+		public DataSet getDataSet(string _sql, string tableName = "myTable", OleDbParameter[] _myParamArray = null, int _timeout = -1)
+		{
+			OleDbCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
+			OleDbDataAdapter myAdapter = new OleDbDataAdapter(command);
+			DataSet ds = new DataSet();
+			myAdapter.Fill(ds, tableName);
+			command.Connection.Close();
+			return ds;
+		}
+
+		public DataTable getDataTable(string _sql, OleDbParameter[] _myParamArray = null, int _timeout = -1)
+		{
+			OleDbCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
+			OleDbDataAdapter myAdapter = new OleDbDataAdapter(command);
+			DataTable dt = new DataTable();
+			myAdapter.Fill(dt);
+			command.Connection.Close();
+			return dt;
+		}
+
+		public int runSQL(string _sql, OleDbParameter[] _myParamArray = null, int _timeout = -1)
+		{
+			OleDbCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
+			int r = command.ExecuteNonQuery();
+			command.Connection.Close();
+			return r;
+		}
+
+		public object getOneValue(string _sql, int _timeout = -1, OleDbParameter[] _myParamArray = null)
+		{
+			OleDbCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
+			object o = command.ExecuteScalar();
+			command.Connection.Close();
+			return o;
+		}
+
+		public int updateTable(string _sql, ref DataTable dt, int _timeout = -1, OleDbParameter[] _myParamArray = null)
+		{
+			OleDbCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
+			OleDbDataAdapter myAdapter = new OleDbDataAdapter(command);
+			OleDbCommandBuilder builder = new OleDbCommandBuilder(myAdapter);
+			int r = myAdapter.Update(dt);
+			command.Connection.Close();
+			return r;
+		}
+
+		public int updateTable_IDENTITY(string _sql, ref DataTable dt, string _identityClmName, int _timeout = -1, OleDbParameter[] _myParamArray = null)
+		{
+			m_IdentityClmName = _identityClmName;
+			OleDbCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
+			OleDbDataAdapter myAdapter = new OleDbDataAdapter(command);
+			myAdapter.RowUpdated += new OleDbRowUpdatedEventHandler(onRowUpdated);
+			OleDbCommandBuilder builder = new OleDbCommandBuilder(myAdapter);
+			m_globalConection = command.Connection;
+			int r = myAdapter.Update(dt);
+			m_globalConection = null;
+			command.Connection.Close();
+			m_IdentityClmName = "";
+			return r;
+		}
+
+		//prida do datable_indexu_1 hodnotu indexu - slouzi pro Update, kdy je potreba najit v zdroji radek pres jeho identifikator 
+		public static void fixIndexInTable(DataTable dt)
+		{
+			int index = 0;
+			foreach (DataRow r in dt.Rows)
+			{
+				r["index1"] = index;
+				index++;
+			}
+		}
+
+		public static string cleanSQL(string sql)
+		{
+			// Takhe vzor se nahrazuje retezcem: ${left}''${right} => zde se uci zdvojnasobi keli jednoducha uvozovka
+			//a to konkretne mezi "left" a "right". Tzn nejdrive se najde vzor '  [text bez ']  '  [text bez ']  '
+			//a pak se najde apostrof s left na sudem misti a right view na licheho. Tzn jsou odstraneny prebytecne mezery z nalezeneho retezce (spojeni left+right), ktery vrati metoda Replace
+
+			//Need to be synchronized
+			lock (_cleanSQL1_init)
+			{
+				if (_cleanSQL1 == null)
+				{
+					_cleanSQL1 = new Regex("(?<left>'[\\w\\d-_ ]*)'(?<right>[\\w\\d-_ ]*')");
+				}
+			}
+			return _cleanSQL1.Replace(sql, "${left}''${right}");
+		}
+
+		public static int booleanToInteger(bool boolVal)
+		{
+			if (boolVal == true)
+			{
+				return 1;
+			}
+			else
+			{
+				return 0;
+			}
+		}
+
+		public static bool integerToBoolean(int intVal)
+		{
+			if (intVal == 0)
+			{
+				return false;
+			}
+			else
+			{
+				return true;
+			}
+		}
+
+		protected void onRowUpdated(object sender, OleDbRowUpdatedEventArgs args)
+		{
+			int newID;
+			OleDbCommand cmd = new OleDbCommand("SELECT @@IDENTITY", m_globalConection);
+			if (args.StatementType == StatementType.Insert)
+			{
+				newID = Conversions.ToInteger(cmd.ExecuteScalar());
+				args.Row[m_IdentityClmName] = newID;
+			}
+		}
+		private static Regex _cleanSQL1;
+		private static readonly object _cleanSQL1_init = new object();
+
+	}
+}
