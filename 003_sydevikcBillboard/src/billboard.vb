@@ -106,7 +106,7 @@ Partial Public Class billboardHTML
     Protected m_savedData As String
     Protected m_size As boardSizes
 End Class
-<System.Serializable()> Public Class BillboardMng
+<System.Serializable(), XmlInclude(GetType(BillboardData))> Public Class BillboardMng
     ' used to update billboards data
     Public refetchEvery As TimeSpan
     Public lastUpdate As DateTime
