@@ -66,7 +66,7 @@ Public Class FMemoryMain
         m_AIStats.join(MemoryBoard1)
         m_AIPlayer.setBoard(MemoryBoard1)
 
-        If (File.Exists("gameOptions.txt")) Then
+        If (File.Exists("gameoptions.txt")) Then
             Dim aStream As Stream = File.Open("gameoptions.txt", FileMode.Open)
             Dim formatter As System.Xml.Serialization.XmlSerializer _
             = New System.Xml.Serialization.XmlSerializer(GetType(gameOptions))

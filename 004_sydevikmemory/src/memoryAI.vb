@@ -30,6 +30,12 @@ Public Class memoryAI
     Protected m_randomizer As System.Random
     Protected m_level As Integer
 
+    Public Enum e_level
+        easy
+        hard
+        impossible
+    End Enum
+
 #Region "ctor"
     Public Sub New()
         MyBase.New()

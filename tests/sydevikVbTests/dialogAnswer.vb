@@ -1,16 +1,19 @@
 ''' <summary>
 ''' Answers the modal windows the code under test opens: types the given text into a file
-''' dialog's name box and accepts; any other modal window (message boxes) is accepted.
+''' dialog's name box, lets the test fill the window in, and accepts it (or closes a window that
+''' has no accept button, such as a message box).
 ''' </summary>
 Public Class dialogAnswer
     Implements IDisposable
 
     Protected m_timer As New Timer()
     Protected m_text As String
+    Protected m_fill As Action(Of Form)
     Public answered As New ArrayList()
 
-    Public Sub New(ByVal text As String)
+    Public Sub New(ByVal text As String, Optional ByVal fill As Action(Of Form) = Nothing)
         m_text = text
+        m_fill = fill
         m_timer.Interval = 100
         AddHandler m_timer.Tick, AddressOf answer
         m_timer.Start()
@@ -18,13 +21,20 @@ Public Class dialogAnswer
 
     Protected Sub answer(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If f.Modal AndAlso f.Visible AndAlso f.AcceptButton IsNot Nothing AndAlso Not answered.Contains(f) Then
+            If f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f) Then
                 answered.Add(f)
                 Dim nameBox As ComboBox = findNameBox(f)
                 If nameBox IsNot Nothing Then
                     nameBox.Text = m_text
                 End If
-                f.AcceptButton.PerformClick()
+                If m_fill IsNot Nothing Then
+                    m_fill(f)
+                End If
+                If f.AcceptButton Is Nothing Then
+                    f.Close()
+                Else
+                    f.AcceptButton.PerformClick()
+                End If
             End If
         Next
     End Sub

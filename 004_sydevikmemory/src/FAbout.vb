@@ -1,0 +1,3 @@
+Public Class FAbout
+
+End Class
