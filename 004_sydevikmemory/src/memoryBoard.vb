@@ -114,7 +114,7 @@ Partial Public Class memoryBoard
     Protected Shared Sub shuffle(ByVal arr As ArrayList)
         Dim r As Random = New Random()
         For i As Integer = 0 To arr.Count - 2
-            swap(arr, i, r.Next(i + 1, arr.Count - 1))
+            swap(arr, i, r.Next(i, arr.Count))
         Next
     End Sub
 
