@@ -108,6 +108,13 @@ Public Class Card
         MyBase.OnClick(e)
     End Sub
 
+    ' A card turned over is painted at once: the board and the computer player sleep on the UI
+    ' thread while cards are up.
+    Protected Overrides Sub OnCheckedChanged(ByVal e As System.EventArgs)
+        MyBase.OnCheckedChanged(e)
+        Refresh()
+    End Sub
+
     Public Sub selectCard()
         ' Goes through the same guard and raises Click, so the board's handler runs.
         OnClick(New EventArgs())
