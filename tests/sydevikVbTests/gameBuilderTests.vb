@@ -29,6 +29,7 @@ Public Class gameBuilderTests
         Assert.Equal({0, 1, 0, 1}, deck.items.Cast(Of cardData)().Select(Function(c) c.ID).ToArray())
         Assert.Equal(New Size(4, 3), CType(deck.items(2), cardDataPicture).image().Size)
         Assert.Equal("cat", CType(deck.items(3), cardDataString).str())
+        Assert.True(sydevik.memory.memoryBoard.isValid(deck.items))
     End Sub
 
     <Fact>

@@ -26,16 +26,23 @@ Public Class testedMain
     End Property
 
     ''' <summary>
-    ''' Opens a deck of text cards with these IDs through File > Open.
+    ''' Text cards with these IDs.
     ''' </summary>
-    Public Function openDeck(ByVal ParamArray ids As Integer()) As dialogAnswer
-        Dim deck As New cardDataCollection()
-        deck.name = "test deck"
-        deck.description = "for the tests"
-        deck.items = New ArrayList(ids.Select(Function(id) New cardDataString(id, "card " & id)).ToArray())
+    Public Shared Function deck(ByVal ParamArray ids As Integer()) As ArrayList
+        Return New ArrayList(ids.Select(Function(id) New cardDataString(id, "card " & id)).ToArray())
+    End Function
+
+    ''' <summary>
+    ''' Opens a deck of these cards through File > Open, answering its windows.
+    ''' </summary>
+    Public Function openDeck(ByVal items As ArrayList) As dialogAnswer
+        Dim cards As New cardDataCollection()
+        cards.name = "test deck"
+        cards.description = "for the tests"
+        cards.items = items
         Dim fileName As String = gameBuilderTests.deckFile()
         Using s As Stream = File.Create(fileName)
-            Call New BinaryFormatter().Serialize(s, deck)
+            Call New BinaryFormatter().Serialize(s, cards)
         End Using
         Using answer As New dialogAnswer(fileName)
             MIOpen.PerformClick()
