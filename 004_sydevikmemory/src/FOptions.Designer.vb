@@ -21,7 +21,7 @@ Partial Class FOptions
         Me.CBWinnersTurn.Location = New System.Drawing.Point(16, 16)
         Me.CBWinnersTurn.Name = "CBWinnersTurn"
         Me.CBWinnersTurn.Size = New System.Drawing.Size(328, 24)
-        Me.CBWinnersTurn.Text = "Winner's turn: a player who makes a match plays again"
+        Me.CBWinnersTurn.Text = "Winner's turn: a match earns another turn"
         '
         'BOK
         '
