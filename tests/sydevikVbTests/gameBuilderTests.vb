@@ -54,45 +54,40 @@ Public Class gameBuilderTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Fills a builder with a picture pair (replacing what it held) and a text pair through its
+    ''' buttons, saves it and checks the saved deck.
+    ''' </summary>
+    Protected Shared Sub saveAndCheckDeck(ByVal addPair As Button, ByVal addPictures As Button, ByVal items As Panel, ByVal name As TextBox, ByVal description As TextBox, ByVal save As Action)
+        Using New dialogAnswer("""" & pictureFile() & """")
+            addPictures.PerformClick()
+        End Using
+        addPair.PerformClick()
+        For Each card As dataEntry In items.Controls.OfType(Of dataEntry)().Skip(2)
+            card.TBStringRep.Text = "  cat "
+        Next
+        name.Text = "my deck"
+        description.Text = "two pairs"
+        Dim saved As String = deckFile()
+        Using New dialogAnswer(saved)
+            save()
+        End Using
+        checkSavedDeck(readDeck(saved))
+    End Sub
+
     <Fact>
     Public Sub PicturesAndTextAreSavedAsADeck()
-        Dim saved As String = deckFile()
         Using form As New sydevik.gameBuilder.gameBuilder()
             form.Show()
             form.BAdd1.PerformClick()
-            Using New dialogAnswer("""" & pictureFile() & """")
-                form.BAddMultiPics.PerformClick()
-            End Using
-            form.BAdd1.PerformClick()
-            For Each card As dataEntry In form.PItems.Controls.OfType(Of dataEntry)().Skip(2)
-                card.TBStringRep.Text = "  cat "
-            Next
-            form.TBName.Text = "my deck"
-            form.TBDescription.Text = "two pairs"
-            Using New dialogAnswer(saved)
-                form.BSave.PerformClick()
-            End Using
+            saveAndCheckDeck(form.BAdd1, form.BAddMultiPics, form.PItems, form.TBName, form.TBDescription, AddressOf form.BSave.PerformClick)
         End Using
-        checkSavedDeck(readDeck(saved))
-
-        saved = deckFile()
         Using host As New Form(), panel As New sydevik.gameBuilder.gameBuilderPanel()
             host.Controls.Add(panel)
             host.Show()
-            Using New dialogAnswer("""" & pictureFile() & """")
-                panel.BAddMultiPics.PerformClick()
-            End Using
             panel.BAdd1.PerformClick()
-            For Each card As dataEntry In panel.PItems.Controls.OfType(Of dataEntry)().Skip(2)
-                card.TBStringRep.Text = "cat "
-            Next
-            panel.TBName.Text = "my deck"
-            panel.TBDescription.Text = "two pairs"
-            Using New dialogAnswer(saved)
-                panel.saveCardDeck()
-            End Using
+            saveAndCheckDeck(panel.BAdd1, panel.BAddMultiPics, panel.PItems, panel.TBName, panel.TBDescription, AddressOf panel.saveCardDeck)
         End Using
-        checkSavedDeck(readDeck(saved))
     End Sub
 
     <Fact>
