@@ -109,10 +109,15 @@ Public Class Card
     End Sub
 
     ' A card turned over is painted at once: the board and the computer player sleep on the UI
-    ' thread while cards are up.
+    ' thread while cards are up. Under Mono a picture face set in OnPaint is only drawn by the
+    ' next paint, which Update gives at once. Mono's X11 driver then keeps the drawing in its
+    ' output buffer until the next round trip to the X server; asking for the pointer is one,
+    ' and unlike DoEvents it dispatches no click made during the wait.
     Protected Overrides Sub OnCheckedChanged(ByVal e As System.EventArgs)
         MyBase.OnCheckedChanged(e)
         Refresh()
+        Update()
+        Dim flushed As Point = MousePosition
     End Sub
 
     Public Sub selectCard()
