@@ -142,7 +142,10 @@ Public Class FMemoryMain
 
     Protected Sub cardSelected(ByVal c As Card, ByVal cardNumber As Integer)
         If (c.getData.cardType = memoryLib.cardData.e_cardType.picture) Then
-            PBSelectedCard.Image = CType(c.getData(), cardDataPicture).image
+            ' Under Mono (libgdiplus) an AutoSize PictureBox draws only an image copied in memory.
+            PBSelectedCard.Image = New Bitmap(CType(c.getData(), cardDataPicture).image)
+            ' Mono keeps the right edge of an auto-sized box anchored right; the bars keep their left.
+            PBSelectedCard.Left = PBTopBorder.Left
 
             PBDownBorder.Location = New Point(PBDownBorder.Location.X, PBSelectedCard.Bottom)
             PBDownBorder.Width = PBSelectedCard.Width
