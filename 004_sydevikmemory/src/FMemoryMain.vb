@@ -155,6 +155,8 @@ Public Class FMemoryMain
             PBSelectedCard.Update()
             PBDownBorder.Update()
             PBTopBorder.Update()
+            ' The board and the computer may sleep next; a round trip to the X server sends this drawing.
+            Dim flushed As Point = MousePosition
         Else
             PBSelectedCard.Image = Nothing
             PBSelectedCard.Text = "NO PIC"
