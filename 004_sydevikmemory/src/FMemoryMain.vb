@@ -37,13 +37,20 @@ Public Class FMemoryMain
         End If
 
         If (OpenFileDialog.ShowDialog() = DialogResult.OK) Then
-            OpenFileDialog.InitialDirectory = OpenFileDialog.FileName
-            Dim aStream As Stream = OpenFileDialog.OpenFile()
-            Dim formatter As BinaryFormatter = New BinaryFormatter
-            Dim data As cardDataCollection = CType(formatter.Deserialize(aStream), cardDataCollection)
-            aStream.Close()
+            OpenFileDialog.InitialDirectory = Path.GetDirectoryName(OpenFileDialog.FileName)
+            Dim data As cardDataCollection = Nothing
+            Using aStream As Stream = OpenFileDialog.OpenFile()
+                Dim formatter As BinaryFormatter = New BinaryFormatter
+                ' A deck file may come from anywhere: only a card deck's own types are read from it.
+                formatter.Binder = New deckBinder
+                Try
+                    data = TryCast(formatter.Deserialize(aStream), cardDataCollection)
+                Catch ex As System.Runtime.Serialization.SerializationException
+                    ' data stays Nothing: the file is no card deck, and is reported as not valid
+                End Try
+            End Using
 
-            If (memoryBoard.isValid(data.items)) Then
+            If (data IsNot Nothing AndAlso memoryBoard.isValid(data.items)) Then
                 MemoryBoard1.init(data.items, m_options)
                 LName.Text = data.name
                 LDescription.Text = data.description

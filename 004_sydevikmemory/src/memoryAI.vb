@@ -45,6 +45,7 @@ Public Class memoryAI
     Public Sub New(ByVal memoryGameBoard As memoryBoard, ByVal level As Integer)
         MyBase.New()
         reset()
+        setLevel(level)
         m_memoryGameBoard = memoryGameBoard
 
         ' Without this handler the AI remembers nothing.
@@ -170,8 +171,8 @@ Public Class memoryAI
                 End If
             Next
             If firstUnveiled Is Nothing Then
-                ' Next(0, n - 1) returns 0 to n - 2; with a single card it returns 0.
-                firstUnveiled = availableCards(m_randomizer.Next(0, availableCards.Length - 1))
+                ' Next(0, n) returns 0 to n - 1, so any available card may be picked.
+                firstUnveiled = availableCards(m_randomizer.Next(0, availableCards.Length))
             End If
         End If
 
@@ -194,7 +195,7 @@ Public Class memoryAI
                 End If
             Next
             If secondUnveiled Is Nothing Then
-                secondUnveiled = availableCards(m_randomizer.Next(0, availableCards.Length - 1))
+                secondUnveiled = availableCards(m_randomizer.Next(0, availableCards.Length))
             End If
             secondUnveiled.selectCard()
         End If

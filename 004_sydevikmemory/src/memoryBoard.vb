@@ -127,6 +127,7 @@ Partial Public Class memoryBoard
     Public Sub reset()
         clear()
         m_turn = -1
+        m_selected1 = Nothing
         shuffle(m_cardDataItems)
         m_solved = 0
         For Each i As Integer In m_playerSolved
@@ -335,6 +336,10 @@ Partial Public Class memoryBoard
     Protected Sub clear()
         m_players.Clear()
         m_playerSolved.Clear()
+        ' The last game's cards are disposed, so their window handles and handlers go with them.
+        For Each crd As Control In New ArrayList(Controls)
+            crd.Dispose()
+        Next
         Controls.Clear()
     End Sub
 

@@ -21,6 +21,19 @@ Public Class playTests
         End Function
     End Class
 
+    ''' <summary>
+    ''' Not a card: notes whether opening a deck made one.
+    ''' </summary>
+    <Serializable>
+    Protected Class notACard
+        Public Shared made As Boolean
+
+        <Runtime.Serialization.OnDeserialized>
+        Protected Sub read(ByVal context As Runtime.Serialization.StreamingContext)
+            made = True
+        End Sub
+    End Class
+
     <Fact>
     Public Sub OnlyDecksOfPairsAreValid()
         Assert.True(memoryBoard.isValid(testedMain.deck(1, 2, 2, 1)))
@@ -42,6 +55,8 @@ Public Class playTests
                 Assert.Equal(1, answer.answered.Count)
             End Using
             Assert.Equal(2, main.openDeck(testedMain.deck(1, 2)).answered.Count)
+            Assert.Equal(2, main.openDeck(New ArrayList({New notACard()})).answered.Count)
+            Assert.False(notACard.made)
             Assert.False(main.MemoryBoard1.hasCards)
             Assert.Equal(1, main.openDeck(testedMain.deck(1, 2, 1, 2)).answered.Count)
             Assert.Equal("test deck", main.LName.Text)
@@ -99,8 +114,9 @@ Public Class playTests
     <Fact>
     Public Sub TheComputerRemembersPairsAndCountsMistakes()
         Using main As New testedMain()
-            main.openDeck(testedMain.deck(0, 1, 2, 0, 1, 2))
+            main.openDeck(testedMain.deck(0, 1, 2, 3, 0, 1, 2, 3))
             main.MISoliter.PerformClick()
+            Dim expert As New memoryAI(main.MemoryBoard1, memoryAI.e_level.impossible)
             main.cardsOf(0)(0).selectCard()
             main.cardsOf(1)(0).selectCard()
             Assert.Equal("0", main.LMistakes.Text)
@@ -112,6 +128,16 @@ Public Class playTests
             CType(main.computer, IMemoryPlayer).yourTurn()
             Assert.All(main.cardsOf(0), Sub(c) Assert.True(c.Checked AndAlso Not c.Enabled))
             Assert.Equal("2", main.LPlayer1Score.Text)
+
+            ' A computer made for a level plays at it: it turns up each partner it has seen.
+            main.cardsOf(3)(0).selectCard()
+            main.cardsOf(1)(1).selectCard()
+            Using New dialogAnswer("")
+                For i As Integer = 1 To 3
+                    CType(expert, IMemoryPlayer).yourTurn()
+                Next
+            End Using
+            Assert.Equal("8", main.LPlayer1Score.Text)
         End Using
     End Sub
 End Class
