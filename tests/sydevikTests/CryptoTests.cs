@@ -1,4 +1,6 @@
+using System;
 using System.Text;
+using System.Threading.Tasks;
 using sydevik.bCrypto;
 using Xunit;
 
@@ -42,6 +44,10 @@ public class CryptoTests
 			wrong = null;
 		}
 		Assert.NotEqual("memory cards", wrong);
+
+		Task<Exception> emptyIV = Task.Run(() => Record.Exception(() => Encryptor.encrypt("memory cards", "secret", "")));
+		Assert.True(emptyIV.Wait(5000));
+		Assert.IsType<ArgumentException>(emptyIV.Result);
 	}
 
 	[Fact]
@@ -58,6 +64,7 @@ public class CryptoTests
 		Crypto crypto = new Crypto();
 		Assert.Equal(Crypto.encrypt("abc"), Crypto.encrypt("abc"));
 		Assert.NotEqual(Crypto.encrypt("abc"), Crypto.encrypt("abd"));
+		Assert.NotEqual(Crypto.encrypt("za\u017C"), Crypto.encrypt("za\u017A"));
 		Assert.Equal(crypto.digitalSignature("abc"), crypto.digitalSignature("abc"));
 		Assert.NotEqual(crypto.digitalSignature("abc"), crypto.digitalSignature("abd"));
 	}

@@ -45,12 +45,8 @@ namespace sydevik.bCrypto
 		///</remarks>
 		public static byte[] string2bytes(string newMessage)
 		{
-			byte[] myEncoding = new byte[newMessage.Length - 1 + 1];
-
-			for (int i = 0; i <= newMessage.Length - 1; i++)
-			{
-				myEncoding[i] = checked((byte)newMessage.ToCharArray()[i]);
-			}
+			// UTF-8 keeps every character, where one byte a character overflows past code 255
+			byte[] myEncoding = System.Text.Encoding.UTF8.GetBytes(newMessage);
 			return myEncoding;
 		}
 

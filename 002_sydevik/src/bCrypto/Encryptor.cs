@@ -52,6 +52,11 @@ namespace sydevik.bCrypto
 			PasswordDeriveBytes secretKey = new PasswordDeriveBytes(_key, UTF8Encoding.ASCII.GetBytes("SALT_PLACEHOLDER"));
 			minKeyAndBlockSize(_algId, ref keySize, ref blockSize);
 			m_encKey = secretKey.GetBytes(keySize / 8);
+			// the IV string is repeated up to the block size, which an empty one never reaches
+			if (_initVec.Length == 0)
+			{
+				throw new ArgumentException("The initialization vector is empty.", "_initVec");
+			}
 			while (_initVec.Length < (blockSize / 8))
 			{
 				_initVec = _initVec + _initVec;

@@ -88,62 +88,98 @@ namespace sydevik.bDBServices
 		public DataSet getDataSet(string _sql, string tableName = "myTable", OleDbParameter[] _myParamArray = null, int _timeout = -1)
 		{
 			OleDbCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
-			OleDbDataAdapter myAdapter = new OleDbDataAdapter(command);
-			DataSet ds = new DataSet();
-			myAdapter.Fill(ds, tableName);
-			command.Connection.Close();
-			return ds;
+			try
+			{
+				OleDbDataAdapter myAdapter = new OleDbDataAdapter(command);
+				DataSet ds = new DataSet();
+				myAdapter.Fill(ds, tableName);
+				return ds;
+			}
+			finally
+			{
+				command.Connection.Close();
+			}
 		}
 
 		public DataTable getDataTable(string _sql, OleDbParameter[] _myParamArray = null, int _timeout = -1)
 		{
 			OleDbCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
-			OleDbDataAdapter myAdapter = new OleDbDataAdapter(command);
-			DataTable dt = new DataTable();
-			myAdapter.Fill(dt);
-			command.Connection.Close();
-			return dt;
+			try
+			{
+				OleDbDataAdapter myAdapter = new OleDbDataAdapter(command);
+				DataTable dt = new DataTable();
+				myAdapter.Fill(dt);
+				return dt;
+			}
+			finally
+			{
+				command.Connection.Close();
+			}
 		}
 
 		public int runSQL(string _sql, OleDbParameter[] _myParamArray = null, int _timeout = -1)
 		{
 			OleDbCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
-			int r = command.ExecuteNonQuery();
-			command.Connection.Close();
-			return r;
+			try
+			{
+				int r = command.ExecuteNonQuery();
+				return r;
+			}
+			finally
+			{
+				command.Connection.Close();
+			}
 		}
 
 		public object getOneValue(string _sql, int _timeout = -1, OleDbParameter[] _myParamArray = null)
 		{
 			OleDbCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
-			object o = command.ExecuteScalar();
-			command.Connection.Close();
-			return o;
+			try
+			{
+				object o = command.ExecuteScalar();
+				return o;
+			}
+			finally
+			{
+				command.Connection.Close();
+			}
 		}
 
 		public int updateTable(string _sql, ref DataTable dt, int _timeout = -1, OleDbParameter[] _myParamArray = null)
 		{
 			OleDbCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
-			OleDbDataAdapter myAdapter = new OleDbDataAdapter(command);
-			OleDbCommandBuilder builder = new OleDbCommandBuilder(myAdapter);
-			int r = myAdapter.Update(dt);
-			command.Connection.Close();
-			return r;
+			try
+			{
+				OleDbDataAdapter myAdapter = new OleDbDataAdapter(command);
+				OleDbCommandBuilder builder = new OleDbCommandBuilder(myAdapter);
+				int r = myAdapter.Update(dt);
+				return r;
+			}
+			finally
+			{
+				command.Connection.Close();
+			}
 		}
 
 		public int updateTable_IDENTITY(string _sql, ref DataTable dt, string _identityClmName, int _timeout = -1, OleDbParameter[] _myParamArray = null)
 		{
 			m_IdentityClmName = _identityClmName;
 			OleDbCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
-			OleDbDataAdapter myAdapter = new OleDbDataAdapter(command);
-			myAdapter.RowUpdated += new OleDbRowUpdatedEventHandler(onRowUpdated);
-			OleDbCommandBuilder builder = new OleDbCommandBuilder(myAdapter);
-			m_globalConection = command.Connection;
-			int r = myAdapter.Update(dt);
-			m_globalConection = null;
-			command.Connection.Close();
-			m_IdentityClmName = "";
-			return r;
+			try
+			{
+				OleDbDataAdapter myAdapter = new OleDbDataAdapter(command);
+				myAdapter.RowUpdated += new OleDbRowUpdatedEventHandler(onRowUpdated);
+				OleDbCommandBuilder builder = new OleDbCommandBuilder(myAdapter);
+				m_globalConection = command.Connection;
+				int r = myAdapter.Update(dt);
+				return r;
+			}
+			finally
+			{
+				m_globalConection = null;
+				command.Connection.Close();
+				m_IdentityClmName = "";
+			}
 		}
 
 		//prida do datable_indexu_1 hodnotu indexu - slouzi pro Update, kdy je potreba najit v zdroji radek pres jeho identifikator 

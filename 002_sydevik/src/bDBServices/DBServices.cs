@@ -95,47 +95,77 @@ namespace sydevik.bDBServices
 		public DataSet getDataSet(string _sql, string tableName = "myTable", SqlParameter[] _myParamArray = null, int _timeout = -1)
 		{
 			SqlCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
-			SqlDataAdapter myAdapter = new SqlDataAdapter(command);
-			DataSet ds = new DataSet();
-			myAdapter.Fill(ds, tableName);
-			command.Connection.Close();
-			return ds;
+			try
+			{
+				SqlDataAdapter myAdapter = new SqlDataAdapter(command);
+				DataSet ds = new DataSet();
+				myAdapter.Fill(ds, tableName);
+				return ds;
+			}
+			finally
+			{
+				command.Connection.Close();
+			}
 		}
 
 		public DataTable getDataTable(string _sql, SqlParameter[] _myParamArray = null, int _timeout = -1)
 		{
 			SqlCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
-			SqlDataAdapter myAdapter = new SqlDataAdapter(command);
-			DataTable dt = new DataTable();
-			myAdapter.Fill(dt);
-			command.Connection.Close();
-			return dt;
+			try
+			{
+				SqlDataAdapter myAdapter = new SqlDataAdapter(command);
+				DataTable dt = new DataTable();
+				myAdapter.Fill(dt);
+				return dt;
+			}
+			finally
+			{
+				command.Connection.Close();
+			}
 		}
 
 		public int runSQL(string _sql, SqlParameter[] _myParamArray = null, int _timeout = -1)
 		{
 			SqlCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
-			int r = command.ExecuteNonQuery();
-			command.Connection.Close();
-			return r;
+			try
+			{
+				int r = command.ExecuteNonQuery();
+				return r;
+			}
+			finally
+			{
+				command.Connection.Close();
+			}
 		}
 
 		public object getOneValue(string _sql, int _timeout = -1, SqlParameter[] _myParamArray = null)
 		{
 			SqlCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
-			object o = command.ExecuteScalar();
-			command.Connection.Close();
-			return o;
+			try
+			{
+				object o = command.ExecuteScalar();
+				return o;
+			}
+			finally
+			{
+				command.Connection.Close();
+			}
 		}
 
 		public int updateTable(string _sql, ref DataTable dt, int _timeout = -1, SqlParameter[] _myParamArray = null)
 		{
 			SqlCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
-			SqlDataAdapter myAdapter = new SqlDataAdapter(command);
-			SqlCommandBuilder builder = new SqlCommandBuilder(myAdapter);
-			int r = myAdapter.Update(dt);
-			command.Connection.Close();
-			return r;
+			try
+			{
+				SqlDataAdapter myAdapter = new SqlDataAdapter(command);
+				SqlCommandBuilder builder = new SqlCommandBuilder(myAdapter);
+				int r = myAdapter.Update(dt);
+				return r;
+			}
+			finally
+			{
+				command.Connection.Close();
+			}
 		}
 
 		//prida do datable_indexu_1 hodnotu indexu - slouzi pro Update, kdy je potreba najit v zdroji radek pres jeho identifikator 
