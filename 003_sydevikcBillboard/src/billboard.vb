@@ -108,17 +108,26 @@ Partial Public Class billboardHTML
 End Class
 <System.Serializable(), XmlInclude(GetType(BillboardData))> Public Class BillboardMng
     ' used to update billboards data
-    Public refetchEvery As TimeSpan
+    <XmlIgnore()> Public refetchEvery As TimeSpan
     Public lastUpdate As DateTime
     Public updateAddres As String
     Public billboardsData As ArrayList
+    ' The XML serializer writes a TimeSpan as an empty element, so refetchEvery is saved as its ticks.
+    Public Property refetchEveryTicks() As Long
+        Get
+            Return refetchEvery.Ticks
+        End Get
+        Set(ByVal Value As Long)
+            refetchEvery = New TimeSpan(Value)
+        End Set
+    End Property
     Sub save()
         Dim serializer As New XmlSerializer(GetType(BillboardMng))
         ' The relative path puts the file in the current directory, and each save overwrites
         ' it.
-        Dim writer As New System.IO.StreamWriter("admanager.txt")
-        serializer.Serialize(writer, Me)
-        writer.Close()
+        Using writer As New System.IO.StreamWriter("admanager.txt")
+            serializer.Serialize(writer, Me)
+        End Using
     End Sub
 End Class
 <System.Serializable()> Public Class BillboardData

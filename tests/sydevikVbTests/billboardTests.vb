@@ -45,6 +45,7 @@ Public Class billboardTests
         data.boardType = billboardType.htmlType
         Dim mng As New BillboardMng()
         mng.updateAddres = "http://127.0.0.1/ads"
+        mng.refetchEvery = TimeSpan.FromHours(6)
         mng.billboardsData = New ArrayList({data})
         mng.save()
         Dim read As BillboardMng
@@ -53,6 +54,7 @@ Public Class billboardTests
         End Using
         Dim readData As BillboardData = CType(read.billboardsData(0), BillboardData)
         Assert.Equal("http://127.0.0.1/ads", read.updateAddres)
+        Assert.Equal(TimeSpan.FromHours(6), read.refetchEvery)
         Assert.Equal(boardSizes.s60x60, readData.boardSize)
         Assert.Equal("<i>ad</i>", readData.dataStr)
         File.Delete("admanager.txt")
