@@ -39,6 +39,13 @@ Public Class gameBuilder
     End Sub
 
     Protected Sub resetItems()
+        ' What the last rebuild showed and the lists no longer hold (its X buttons, cards a
+        ' picture batch replaced) is disposed; the listed cards are added again below.
+        For Each old As Control In New ArrayList(PItems.Controls)
+            If Not m_items1.Contains(old) AndAlso Not m_items2.Contains(old) Then
+                old.Dispose()
+            End If
+        Next
         PItems.Controls.Clear()
         Dim d1 As dataEntry
         Dim d2 As dataEntry
@@ -71,11 +78,14 @@ Public Class gameBuilder
         Dim b As System.Windows.Forms.Button = CType(sender, System.Windows.Forms.Button)
         PItems.Controls.Remove(m_items1(b.Tag))
         PItems.Controls.Remove(m_items2(b.Tag))
+        m_items1(b.Tag).Dispose()
+        m_items2(b.Tag).Dispose()
         ' Tag is the index given by the last rebuild, and resetItems below renumbers the
         ' remaining pairs.
         m_items1.RemoveAt(b.Tag)
         m_items2.RemoveAt(b.Tag)
         PItems.Controls.Remove(b)
+        b.Dispose()
         Me.resetItems()
     End Sub
 
@@ -116,34 +126,34 @@ Public Class gameBuilder
 
     Private Sub BSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BSave.Click
         If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
-            Dim io As Stream = SaveFileDialog1.OpenFile()
-            If io IsNot Nothing Then
-                Dim items As ArrayList = New ArrayList()
-                Dim cv As dataEntry
-                For Each cv In m_items1
-                    ' A card with no picture is saved as its trimmed text instead.
-                    If cv.PBImgRep.Image Is Nothing Then
-                        items.Add(New cardDataString(cv.TBValue.Text, cv.TBStringRep.Text.Trim()))
-                    Else
-                        items.Add(New cardDataPicture(cv.TBValue.Text, cv.PBImgRep.Image))
-                    End If
-                Next
-                ' The first cards of every pair are written first, then all second cards.
-                For Each cv In m_items2
-                    If cv.PBImgRep.Image Is Nothing Then
-                        items.Add(New cardDataString(cv.TBValue.Text, cv.TBStringRep.Text.Trim()))
-                    Else
-                        items.Add(New cardDataPicture(cv.TBValue.Text, cv.PBImgRep.Image))
-                    End If
-                Next
-                Dim cardsCollection As cardDataCollection = New cardDataCollection()
-                cardsCollection.name = TBName.Text
-                cardsCollection.description = TBDescription.Text
-                cardsCollection.items = items
-                Dim bft As BinaryFormatter = New BinaryFormatter()
-                bft.Serialize(io, cardsCollection)
-                io.Close()
-            End If
+            Using io As Stream = SaveFileDialog1.OpenFile()
+                If io IsNot Nothing Then
+                    Dim items As ArrayList = New ArrayList()
+                    Dim cv As dataEntry
+                    For Each cv In m_items1
+                        ' A card with no picture is saved as its trimmed text instead.
+                        If cv.PBImgRep.Image Is Nothing Then
+                            items.Add(New cardDataString(cv.TBValue.Text, cv.TBStringRep.Text.Trim()))
+                        Else
+                            items.Add(New cardDataPicture(cv.TBValue.Text, cv.PBImgRep.Image))
+                        End If
+                    Next
+                    ' The first cards of every pair are written first, then all second cards.
+                    For Each cv In m_items2
+                        If cv.PBImgRep.Image Is Nothing Then
+                            items.Add(New cardDataString(cv.TBValue.Text, cv.TBStringRep.Text.Trim()))
+                        Else
+                            items.Add(New cardDataPicture(cv.TBValue.Text, cv.PBImgRep.Image))
+                        End If
+                    Next
+                    Dim cardsCollection As cardDataCollection = New cardDataCollection()
+                    cardsCollection.name = TBName.Text
+                    cardsCollection.description = TBDescription.Text
+                    cardsCollection.items = items
+                    Dim bft As BinaryFormatter = New BinaryFormatter()
+                    bft.Serialize(io, cardsCollection)
+                End If
+            End Using
         End If
     End Sub
 End Class

@@ -33,6 +33,13 @@ Public Class gameBuilderPanel
         m_items2.Clear()
     End Sub
     Protected Sub resetItems()
+        ' What the last rebuild showed and the lists no longer hold (its X buttons, cards a
+        ' picture batch replaced) is disposed; the listed cards are added again below.
+        For Each old As Control In New ArrayList(PItems.Controls)
+            If Not m_items1.Contains(old) AndAlso Not m_items2.Contains(old) Then
+                old.Dispose()
+            End If
+        Next
         PItems.Controls.Clear()
 
         Dim ed1, ed2 As dataEntry
@@ -72,11 +79,14 @@ Public Class gameBuilderPanel
 
         PItems.Controls.Remove(m_items1(id.Tag))
         PItems.Controls.Remove(m_items2(id.Tag))
+        m_items1(id.Tag).Dispose()
+        m_items2(id.Tag).Dispose()
 
         m_items1.RemoveAt(id.Tag)
         m_items2.RemoveAt(id.Tag)
 
         PItems.Controls.Remove(id)
+        id.Dispose()
 
         resetItems()
     End Sub
@@ -96,44 +106,44 @@ Public Class gameBuilderPanel
 
             'uzyskanie strumienia saveFileDialog1.openFile
 
-            Dim hdd As IO.Stream = SaveFileDialog1.OpenFile()
-            If Not (hdd Is Nothing) Then
+            Using hdd As IO.Stream = SaveFileDialog1.OpenFile()
+                If Not (hdd Is Nothing) Then
 
-                'utworzenie cardDataCollection
+                    'utworzenie cardDataCollection
 
-                Dim lst As ArrayList = New ArrayList()
-                ' First cards of every pair, then all second cards, so each id appears twice in
-                ' the saved list.
-                For Each item As dataEntry In m_items1
+                    Dim lst As ArrayList = New ArrayList()
+                    ' First cards of every pair, then all second cards, so each id appears twice in
+                    ' the saved list.
+                    For Each item As dataEntry In m_items1
 
-                    ' A loaded picture takes precedence over the typed text.
-                    If (item.PBImgRep.Image Is Nothing) Then
-                        ' CInt throws if the value text is not a number.
-                        lst.Add(New cardDataString(CInt(item.TBValue.Text), item.TBStringRep.Text.Trim()))
-                    Else
-                        lst.Add(New cardDataPicture(CInt(item.TBValue.Text), item.PBImgRep.Image))
-                    End If
-                Next
-                For Each item As dataEntry In m_items2
+                        ' A loaded picture takes precedence over the typed text.
+                        If (item.PBImgRep.Image Is Nothing) Then
+                            ' CInt throws if the value text is not a number.
+                            lst.Add(New cardDataString(CInt(item.TBValue.Text), item.TBStringRep.Text.Trim()))
+                        Else
+                            lst.Add(New cardDataPicture(CInt(item.TBValue.Text), item.PBImgRep.Image))
+                        End If
+                    Next
+                    For Each item As dataEntry In m_items2
 
-                    If (item.PBImgRep.Image Is Nothing) Then
-                        lst.Add(New cardDataString(CInt(item.TBValue.Text), item.TBStringRep.Text.Trim()))
-                    Else
-                        lst.Add(New cardDataPicture(CInt(item.TBValue.Text), item.PBImgRep.Image))
-                    End If
-                Next
+                        If (item.PBImgRep.Image Is Nothing) Then
+                            lst.Add(New cardDataString(CInt(item.TBValue.Text), item.TBStringRep.Text.Trim()))
+                        Else
+                            lst.Add(New cardDataPicture(CInt(item.TBValue.Text), item.PBImgRep.Image))
+                        End If
+                    Next
 
-                Dim cdc As New cardDataCollection()
-                cdc.name = TBName.Text
-                cdc.description = TBDescription.Text
-                cdc.items = lst
+                    Dim cdc As New cardDataCollection()
+                    cdc.name = TBName.Text
+                    cdc.description = TBDescription.Text
+                    cdc.items = lst
 
-                'użycie BinaryFormatter, żeby serializować cardDataCollection do strumienia
-                Dim formatter As New BinaryFormatter()
-                formatter.Serialize(hdd, cdc)
-                hdd.Close()
+                    'użycie BinaryFormatter, żeby serializować cardDataCollection do strumienia
+                    Dim formatter As New BinaryFormatter()
+                    formatter.Serialize(hdd, cdc)
 
-            End If
+                End If
+            End Using
         End If
 
     End Sub
