@@ -1,5 +1,4 @@
 using System.Windows.Forms;
-using Microsoft.VisualBasic.CompilerServices;
 
 /// <summary>
 /// combo box schopny autokompletace s vlastnosti AutoCompleteCaseSensitive 
@@ -13,22 +12,21 @@ namespace sydevik.bControls
 		}
 		protected override void OnKeyPress(KeyPressEventArgs e)
 		{
-			int prevIndex;
-			if ((char.IsControl(e.KeyChar)))
+			if (char.IsControl(e.KeyChar))
 			{
 				return;
 			}
-			string txt = Text.Substring(0, SelectionStart) + Conversions.ToString(e.KeyChar);
-			prevIndex = FindStringExact(txt);
-			if (prevIndex==-1)
+			string txt = Text.Substring(0, SelectionStart) + e.KeyChar.ToString();
+			int foundIndex = FindStringExact(txt);
+			if (foundIndex==-1)
 			{
-				prevIndex = FindString(txt);
+				foundIndex = FindString(txt);
 			}
-			if (prevIndex==-1)
+			if (foundIndex==-1)
 			{
 				return;
 			}
-			SelectedIndex = prevIndex;
+			SelectedIndex = foundIndex;
 			SelectionStart = txt.Length;
 			SelectionLength = Text.Length - SelectionStart;
 			e.Handled = true;

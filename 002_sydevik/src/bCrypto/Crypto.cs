@@ -15,24 +15,16 @@ namespace sydevik.bCrypto
 
 		public static string encrypt(string msg)
 		{
-			byte[] msgBuffer;
-			byte[] cipherBuffer;
-			string cipherText = "";
-			msgBuffer = string2bytes(msg);//kovertuje string do byte
+			byte[] msgBuffer = string2bytes(msg);//kovertuje string do byte
 			RijndaelManaged aesAlg = new RijndaelManaged();
 			ICryptoTransform encryptor = aesAlg.CreateEncryptor(myKey, myIV);
-			cipherBuffer = getOutput(encryptor, msgBuffer);
-			cipherText = bytes2String(cipherBuffer);
-			return cipherText;
+			return bytes2String(getOutput(encryptor, msgBuffer));
 
 		}
 
-		private static byte[] getOutput(ICryptoTransform tnsOperation, byte[] InputBuffer)
+		private static byte[] getOutput(ICryptoTransform transform, byte[] InputBuffer)
 		{
-			byte[] OutputBuffer;
-
-			OutputBuffer = tnsOperation.TransformFinalBlock(InputBuffer, 0, InputBuffer.Length);
-			return OutputBuffer;
+			return transform.TransformFinalBlock(InputBuffer, 0, InputBuffer.Length);
 
 		}
 
@@ -46,8 +38,7 @@ namespace sydevik.bCrypto
 		public static byte[] string2bytes(string newMessage)
 		{
 			// UTF-8 keeps every character, where one byte a character overflows past code 255
-			byte[] myEncoding = System.Text.Encoding.UTF8.GetBytes(newMessage);
-			return myEncoding;
+			return System.Text.Encoding.UTF8.GetBytes(newMessage);
 		}
 
 		public static string bytes2String(byte[] bytesToWrite)

@@ -2,7 +2,6 @@ using System;
 using System.Text;
 using System.Security.Cryptography;
 using System.IO;
-using Microsoft.VisualBasic.CompilerServices;
 
 namespace sydevik.bCrypto
 {
@@ -49,7 +48,7 @@ namespace sydevik.bCrypto
 			m_algorithmID = _algId;
 			int blockSize = 0;
 			int keySize = 0;
-			PasswordDeriveBytes secretKey = new PasswordDeriveBytes(_key, UTF8Encoding.ASCII.GetBytes("SALT_PLACEHOLDER"));
+			PasswordDeriveBytes secretKey = new PasswordDeriveBytes(_key, Encoding.ASCII.GetBytes("SALT_PLACEHOLDER"));
 			minKeyAndBlockSize(_algId, ref keySize, ref blockSize);
 			m_encKey = secretKey.GetBytes(keySize / 8);
 			// the IV string is repeated up to the block size, which an empty one never reaches
@@ -62,7 +61,7 @@ namespace sydevik.bCrypto
 				_initVec = _initVec + _initVec;
 			}
 			_initVec = _initVec.Substring(0, (blockSize / 8));
-			m_initVec = UTF8Encoding.ASCII.GetBytes(_initVec);
+			m_initVec = Encoding.ASCII.GetBytes(_initVec);
 			m_transformEnc = getEncryptorServiceProvider(m_algorithmID, m_encKey, m_initVec);
 			m_transformDec = GetDecryptorServiceProvider(m_algorithmID, m_encKey, m_initVec);
 		}
@@ -73,7 +72,7 @@ namespace sydevik.bCrypto
 		//**********************************************************************
 		public static void minKeyAndBlockSize(EncryptionAlgorithm _algId, ref int _keySize, ref int _blockSize)
 		{
-			SymmetricAlgorithm encryptionAlgorithm = SymmetricAlgorithm.Create(((Enum)_algId).ToString());
+			SymmetricAlgorithm encryptionAlgorithm = SymmetricAlgorithm.Create(_algId.ToString());
 			_keySize = encryptionAlgorithm.LegalKeySizes[0].MinSize;
 			_blockSize = encryptionAlgorithm.LegalBlockSizes[0].MinSize;
 		}
@@ -106,7 +105,7 @@ namespace sydevik.bCrypto
 					algEnc_Rijndael.Mode = CipherMode.CBC;
 					return algEnc_Rijndael.CreateEncryptor(_encKey, _initVec);
 				default:
-					throw new System.Security.Cryptography.CryptographicException("Algorithm ID '" + ((Enum)_algId).ToString() + "' not supported.");
+					throw new System.Security.Cryptography.CryptographicException("Algorithm ID '" + _algId.ToString() + "' not supported.");
 			}
 		}
 
@@ -124,21 +123,21 @@ namespace sydevik.bCrypto
 				case EncryptionAlgorithm.DES:
 					DESCryptoServiceProvider algDec_DES = new DESCryptoServiceProvider();
 					algDec_DES.Mode = CipherMode.CBC;
-					return (ICryptoTransform)algDec_DES.CreateDecryptor(_encKey, _initVec);
+					return algDec_DES.CreateDecryptor(_encKey, _initVec);
 				case EncryptionAlgorithm.TripleDES:
 					TripleDESCryptoServiceProvider algDec_TripleDES = new TripleDESCryptoServiceProvider();
 					algDec_TripleDES.Mode = CipherMode.CBC;
-					return (ICryptoTransform)algDec_TripleDES.CreateDecryptor(_encKey, _initVec);
+					return algDec_TripleDES.CreateDecryptor(_encKey, _initVec);
 				case EncryptionAlgorithm.RC2:
 					RC2CryptoServiceProvider algDec_RC2 = new RC2CryptoServiceProvider();
 					algDec_RC2.Mode = CipherMode.CBC;
-					return (ICryptoTransform)algDec_RC2.CreateDecryptor(_encKey, _initVec);
+					return algDec_RC2.CreateDecryptor(_encKey, _initVec);
 				case EncryptionAlgorithm.Rijndael:
 					RijndaelManaged algDec_Rijndael = new RijndaelManaged();
 					algDec_Rijndael.Mode = CipherMode.CBC;
-					return (ICryptoTransform)algDec_Rijndael.CreateDecryptor(_encKey, _initVec);
+					return algDec_Rijndael.CreateDecryptor(_encKey, _initVec);
 				default:
-					throw new System.Security.Cryptography.CryptographicException("Algorithm ID '" + ((Enum)_algId).ToString() + "' not supported.");
+					throw new System.Security.Cryptography.CryptographicException("Algorithm ID '" + _algId.ToString() + "' not supported.");
 			}
 		}
 
@@ -168,8 +167,8 @@ namespace sydevik.bCrypto
 		//**********************************************************************
 		public static string encrypt(string _data, string _passWord, string _IV)
 		{
-			Encryptor fu = new Encryptor(EncryptionAlgorithm.DES, _passWord, _IV);
-			return fu.encrypt(_data);
+			Encryptor encryptor = new Encryptor(EncryptionAlgorithm.DES, _passWord, _IV);
+			return encryptor.encrypt(_data);
 		}
 
 		//**********************************************************************
@@ -178,9 +177,7 @@ namespace sydevik.bCrypto
 		//**********************************************************************
 		public string encrypt(string _data)
 		{
-			byte[] EncryptedText;
-			EncryptedText = this.encrypt(new UTF8Encoding().GetBytes(_data));
-			return Convert.ToBase64String(EncryptedText);
+			return Convert.ToBase64String(this.encrypt(new UTF8Encoding().GetBytes(_data)));
 		}
 
 		//**********************************************************************
@@ -189,9 +186,7 @@ namespace sydevik.bCrypto
 		//**********************************************************************
 		public byte[] encrypt(byte[] _bytesData)
 		{
-			byte[] CipherBytes;
-			CipherBytes = m_transformEnc.TransformFinalBlock(_bytesData, 0, _bytesData.Length);
-			return (CipherBytes);
+			return m_transformEnc.TransformFinalBlock(_bytesData, 0, _bytesData.Length);
 		}
 
 		//**********************************************************************
@@ -213,8 +208,7 @@ namespace sydevik.bCrypto
 			}
 			encStream.FlushFinalBlock();
 			encStream.Close();
-			byte[] cipherBytes = memStream.ToArray();
-			return (cipherBytes);
+			return memStream.ToArray();
 		}
 
 
@@ -228,8 +222,8 @@ namespace sydevik.bCrypto
 		//**********************************************************************
 		public static string decrypt(string _data, string _passWord, string _IV)
 		{
-			Encryptor aa = new Encryptor(EncryptionAlgorithm.DES, _passWord, _IV);
-			return aa.decrypt(_data);
+			Encryptor encryptor = new Encryptor(EncryptionAlgorithm.DES, _passWord, _IV);
+			return encryptor.decrypt(_data);
 		}
 
 		//**********************************************************************
@@ -238,9 +232,7 @@ namespace sydevik.bCrypto
 		//**********************************************************************
 		public string decrypt(string _data)
 		{
-			byte[] DecryptedText;
-			DecryptedText = this.decrypt(System.Convert.FromBase64String(_data));
-			return new UTF8Encoding().GetString(DecryptedText);
+			return new UTF8Encoding().GetString(this.decrypt(System.Convert.FromBase64String(_data)));
 		}
 
 		//**********************************************************************
@@ -249,9 +241,7 @@ namespace sydevik.bCrypto
 		//**********************************************************************
 		public byte[] decrypt(byte[] _bytesData)
 		{
-			byte[] PlainText;
-			PlainText = m_transformDec.TransformFinalBlock(_bytesData, 0, _bytesData.Length);
-			return (PlainText);
+			return m_transformDec.TransformFinalBlock(_bytesData, 0, _bytesData.Length);
 		}
 
 		//**********************************************************************
@@ -265,7 +255,7 @@ namespace sydevik.bCrypto
 			decStream = new CryptoStream(memStream, m_transformDec, CryptoStreamMode.Write);
 			try
 			{
-				decStream.Write(_bytesData, 0, (int)_bytesData.Length);
+				decStream.Write(_bytesData, 0, _bytesData.Length);
 			}
 			catch (Exception exc)
 			{
@@ -273,8 +263,7 @@ namespace sydevik.bCrypto
 			}
 			decStream.FlushFinalBlock();
 			decStream.Close();
-			byte[] plainBytes = memStream.ToArray();
-			return (plainBytes);
+			return memStream.ToArray();
 		}
 
 		//**********************************************************************

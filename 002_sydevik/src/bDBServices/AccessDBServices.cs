@@ -57,7 +57,7 @@ namespace sydevik.bDBServices
 
 		private OleDbCommand getCommand(dbType _dbType, string _sql, int _commandTimeout = -1, OleDbParameter[] myParamArray = null)
 		{
-			OleDbConnection con = default(OleDbConnection);
+			OleDbConnection con = null;
 			switch (_dbType)
 			{
 				case dbType.ONLINE:
@@ -75,7 +75,7 @@ namespace sydevik.bDBServices
 				// hodnota timeoutu se zmenila pres vlastnost commandTimeout, je treba ji zohlednit
 				command.CommandTimeout = m_commandTimeout;
 			}
-			if ((myParamArray != null))
+			if (myParamArray != null)
 			{
 				foreach (OleDbParameter myParam in myParamArray)
 				{
@@ -122,8 +122,7 @@ namespace sydevik.bDBServices
 			OleDbCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
 			try
 			{
-				int r = command.ExecuteNonQuery();
-				return r;
+				return command.ExecuteNonQuery();
 			}
 			finally
 			{
@@ -136,8 +135,7 @@ namespace sydevik.bDBServices
 			OleDbCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
 			try
 			{
-				object o = command.ExecuteScalar();
-				return o;
+				return command.ExecuteScalar();
 			}
 			finally
 			{
@@ -152,8 +150,7 @@ namespace sydevik.bDBServices
 			{
 				OleDbDataAdapter myAdapter = new OleDbDataAdapter(command);
 				OleDbCommandBuilder builder = new OleDbCommandBuilder(myAdapter);
-				int r = myAdapter.Update(dt);
-				return r;
+				return myAdapter.Update(dt);
 			}
 			finally
 			{
@@ -171,8 +168,7 @@ namespace sydevik.bDBServices
 				myAdapter.RowUpdated += new OleDbRowUpdatedEventHandler(onRowUpdated);
 				OleDbCommandBuilder builder = new OleDbCommandBuilder(myAdapter);
 				m_globalConection = command.Connection;
-				int r = myAdapter.Update(dt);
-				return r;
+				return myAdapter.Update(dt);
 			}
 			finally
 			{
@@ -200,14 +196,14 @@ namespace sydevik.bDBServices
 			//a pak se najde apostrof s left na sudem misti a right view na licheho. Tzn jsou odstraneny prebytecne mezery z nalezeneho retezce (spojeni left+right), ktery vrati metoda Replace
 
 			//Need to be synchronized
-			lock (_cleanSQL1_init)
+			lock (cleanSQLRegexLock)
 			{
-				if (_cleanSQL1 == null)
+				if (cleanSQLRegex == null)
 				{
-					_cleanSQL1 = new Regex("(?<left>'[\\w\\d-_ ]*)'(?<right>[\\w\\d-_ ]*')");
+					cleanSQLRegex = new Regex("(?<left>'[\\w\\d-_ ]*)'(?<right>[\\w\\d-_ ]*')");
 				}
 			}
-			return _cleanSQL1.Replace(sql, "${left}''${right}");
+			return cleanSQLRegex.Replace(sql, "${left}''${right}");
 		}
 
 		public static int booleanToInteger(bool boolVal)
@@ -244,8 +240,8 @@ namespace sydevik.bDBServices
 				args.Row[m_IdentityClmName] = newID;
 			}
 		}
-		private static Regex _cleanSQL1;
-		private static readonly object _cleanSQL1_init = new object();
+		private static Regex cleanSQLRegex;
+		private static readonly object cleanSQLRegexLock = new object();
 
 	}
 }

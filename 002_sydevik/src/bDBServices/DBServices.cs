@@ -64,7 +64,7 @@ namespace sydevik.bDBServices
 
 		private SqlCommand getCommand(dbType _dbType, string _sql, int _commandTimeout = -1, SqlParameter[] myParamArray = null)
 		{
-			SqlConnection con = default(SqlConnection);
+			SqlConnection con = null;
 			switch (_dbType)
 			{
 				case dbType.ONLINE:
@@ -82,7 +82,7 @@ namespace sydevik.bDBServices
 				// hodnota timeoutu se zmenila pres vlastnost commandTimeout, je treba ji zohlednit
 				command.CommandTimeout = m_commandTimeout;
 			}
-			if ((myParamArray != null))
+			if (myParamArray != null)
 			{
 				foreach (SqlParameter myParam in myParamArray)
 				{
@@ -129,8 +129,7 @@ namespace sydevik.bDBServices
 			SqlCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
 			try
 			{
-				int r = command.ExecuteNonQuery();
-				return r;
+				return command.ExecuteNonQuery();
 			}
 			finally
 			{
@@ -143,8 +142,7 @@ namespace sydevik.bDBServices
 			SqlCommand command = getCommand(dbType.ONLINE, _sql, _timeout, _myParamArray);
 			try
 			{
-				object o = command.ExecuteScalar();
-				return o;
+				return command.ExecuteScalar();
 			}
 			finally
 			{
@@ -159,8 +157,7 @@ namespace sydevik.bDBServices
 			{
 				SqlDataAdapter myAdapter = new SqlDataAdapter(command);
 				SqlCommandBuilder builder = new SqlCommandBuilder(myAdapter);
-				int r = myAdapter.Update(dt);
-				return r;
+				return myAdapter.Update(dt);
 			}
 			finally
 			{
@@ -186,14 +183,14 @@ namespace sydevik.bDBServices
 			//a pak se najde apostrof s left na sudem misti a right view na licheho. Tzn jsou odstraneny prebytecne mezery z nalezeneho retezce (spojeni left+right), ktery vrati metoda Replace
 
 			//Need to be synchronized
-			lock (_cleanSQL1_init)
+			lock (cleanSQLRegexLock)
 			{
-				if (_cleanSQL1 == null)
+				if (cleanSQLRegex == null)
 				{
-					_cleanSQL1 = new Regex("(?<left>'[\\w\\d-_ ]*)'(?<right>[\\w\\d-_ ]*')");
+					cleanSQLRegex = new Regex("(?<left>'[\\w\\d-_ ]*)'(?<right>[\\w\\d-_ ]*')");
 				}
 			}
-			return _cleanSQL1.Replace(sql, "${left}''${right}");
+			return cleanSQLRegex.Replace(sql, "${left}''${right}");
 		}
 
 		public static int booleanToInteger(bool boolVal)
@@ -219,8 +216,8 @@ namespace sydevik.bDBServices
 				return true;
 			}
 		}
-		private static Regex _cleanSQL1;
-		private static readonly object _cleanSQL1_init = new object();
+		private static Regex cleanSQLRegex;
+		private static readonly object cleanSQLRegexLock = new object();
 
 	}
 }
