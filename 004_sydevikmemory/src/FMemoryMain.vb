@@ -106,25 +106,25 @@ Public Class FMemoryMain
         LUserMsgs.Refresh()
     End Sub
 
-    Protected Sub scoreUpdated(ByVal palyerNum As Integer, ByVal playerName As String, ByVal score As Integer)
-        Dim lable As Label
+    Protected Sub scoreUpdated(ByVal playerNum As Integer, ByVal playerName As String, ByVal score As Integer)
+        Dim scoreLabel As Label
         Dim pb As PictureBox
 
-        Select Case palyerNum
+        Select Case playerNum
             Case 0
-                lable = LPlayer1Score
+                scoreLabel = LPlayer1Score
                 pb = PBPlayer1
 
             Case 1
-                lable = LPlayer2Score
+                scoreLabel = LPlayer2Score
                 pb = PBPlayer2
         End Select
 
         setPlayerName(pb, playerName)
 
-        lable.Text = score.ToString
+        scoreLabel.Text = score.ToString
         pb.Update()
-        lable.Update()
+        scoreLabel.Update()
     End Sub
 
     Protected Sub setPlayerName(ByVal pb As PictureBox, ByVal name As String)
@@ -148,7 +148,7 @@ Public Class FMemoryMain
     End Sub
 
     Protected Sub cardSelected(ByVal c As Card, ByVal cardNumber As Integer)
-        If (c.getData.cardType = memoryLib.cardData.e_cardType.picture) Then
+        If (c.getData.cardType = memoryLib.cardData.e_cardType.Picture) Then
             ' Under Mono (libgdiplus) an AutoSize PictureBox draws only an image copied in memory.
             PBSelectedCard.Image = New Bitmap(CType(c.getData(), cardDataPicture).image)
             ' Mono keeps the right edge of an auto-sized box anchored right; the bars keep their left.

@@ -7,7 +7,6 @@ Public Class driver
     'here we start everything
     <STAThread()> _
     Public Shared Sub main()
-        Dim except As Exception
         Dim reg As RegistrationMng = New RegistrationMng()
 
         'display splash
@@ -36,8 +35,7 @@ Public Class driver
 
         Try
             Application.Run(New FMemoryMain(reg))
-        Catch input As Exception
-            except = input
+        Catch except As Exception
             ' Any exception from the main form ends up here and main returns, ending the
             ' program.
             System.Diagnostics.Trace.Fail(except.Message, except.ToString())

@@ -209,10 +209,8 @@ Public Class memoryAI
     ''' </summary>
     Protected Function tryToFindMatch(ByVal first As Card) As Boolean
         'recall card with a match
-        Dim rnd As Double = m_randomizer.NextDouble()
-
         ' check againt thershold 
-        If rnd < getLevelThreshold() Then
+        If m_randomizer.NextDouble() < getLevelThreshold() Then
             Dim pair As Card = Nothing
             If m_monitorSecond.Contains(first.getData().ID) Then
                 pair = CType(m_monitorSecond(first.getData().ID), Card)
@@ -251,9 +249,7 @@ Public Class memoryAI
                 If m_monitorSecond.Contains(enumerator.Key) Then
                     If Not CType(enumerator.Value, Card).cardSelected Then
                         'check against thershold 
-                        Dim rnd As Double = m_randomizer.NextDouble()
-
-                        If rnd < getLevelThreshold() Then
+                        If m_randomizer.NextDouble() < getLevelThreshold() Then
                             Return CType(enumerator.Value, Card)
                         End If
                         Return Nothing
@@ -268,16 +264,15 @@ Public Class memoryAI
     ''' Any level other than 0, 1 or 2 gives 0.0, so recall never succeeds.
     ''' </summary>
     Protected Function getLevelThreshold() As Double
-        Dim retval As Double
         Select Case m_level
-            Case 2
+            Case e_level.impossible
                 Return 1.0
-            Case 1
+            Case e_level.hard
                 Return 0.7
-            Case 0
+            Case e_level.easy
                 Return 0.4
         End Select
-        Return retval
+        Return 0.0
     End Function
 
     ''' <summary>

@@ -158,17 +158,15 @@ Partial Public Class memoryBoard
             Dim crd As Card = New Card(CType(m_cardDataItems(cardNum), cardData), w, h)
 
             If cardNum <> 0 Then
-                ' x holds the row offset and y the column offset, which is why the Point is
-                ' built as (y, x).
                 If cardNum Mod itemsPerGrid = 0 Then
                     'new line
-                    x += crd.Height + ITEM_SPACE
-                    y = ITEM_SPACE
+                    y += crd.Height + ITEM_SPACE
+                    x = ITEM_SPACE
                 Else
-                    y += crd.Width + ITEM_SPACE
+                    x += crd.Width + ITEM_SPACE
                 End If
             End If
-            crd.Location = New System.Drawing.Point(y, x)
+            crd.Location = New System.Drawing.Point(x, y)
             ' Card.OnClick drops clicks on cards already face up unless unlocked, so during
             ' play this handler only sees fresh picks.
             AddHandler crd.Click, AddressOf itemSelected
@@ -259,7 +257,7 @@ Partial Public Class memoryBoard
                 m_selected1 = Nothing
 
                 ' The win check comes before nextTurn so no turn begins after the last pair.
-                checkWiningCondition()
+                checkWinningCondition()
 
                 If Not m_gameOver Then
                     nextTurn(madeAMatch)
@@ -278,12 +276,12 @@ Partial Public Class memoryBoard
             m_turn += 1
             m_turn = m_turn Mod m_players.Count
         End If
-        Dim mpData As IMemoryPlayer = CType(m_players(m_turn), IMemoryPlayer)
-        If Not mpData.isHuman() Then
+        Dim player As IMemoryPlayer = CType(m_players(m_turn), IMemoryPlayer)
+        If Not player.isHuman() Then
             Me.Cursor = Cursors.WaitCursor
         End If
-        RaiseEvent turnNotification(mpData.name)
-        mpData.yourTurn()
+        RaiseEvent turnNotification(player.name)
+        player.yourTurn()
         ' Reached only after yourTurn returns, which includes the computer's whole turn and
         ' any turns nested in it.
         Me.Cursor = Cursors.Default
@@ -300,7 +298,7 @@ Partial Public Class memoryBoard
     ''' The comparison is strict, so on a tie the lowest index wins: scores 4, 4, 2 give player
     ''' 0.
     ''' </summary>
-    Protected Sub checkWiningCondition()
+    Protected Sub checkWinningCondition()
         If m_solved = m_cardDataItems.Count Then
             Dim i As Integer
             Dim max As Integer = -1
@@ -377,16 +375,16 @@ Partial Public Class memoryBoard
     'borders
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         'draw boerder
-        Static sam1 As System.Drawing.Image = New System.Drawing.Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("sydevik.memolefttop.gif"))
+        Static topStrip As System.Drawing.Image = New System.Drawing.Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("sydevik.memolefttop.gif"))
         ' Static locals in an instance method load once per board, on its first paint.
-        Static sam2 As System.Drawing.Image = New System.Drawing.Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("sydevik.memoleftdown.gif"))
+        Static bottomStrip As System.Drawing.Image = New System.Drawing.Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("sydevik.memoleftdown.gif"))
         'draw decoration on side of every card
         For Each crd As Control In Controls
             Dim x As Integer = crd.Left
             Dim y As Integer = crd.Top
             ' A strip is drawn above and below each card, stretched to the card's width.
-            e.Graphics.DrawImage(sam1, x, y - sam1.Height, crd.Width, sam1.Height)
-            e.Graphics.DrawImage(sam2, x, y + crd.Height, crd.Width, sam2.Height)
+            e.Graphics.DrawImage(topStrip, x, y - topStrip.Height, crd.Width, topStrip.Height)
+            e.Graphics.DrawImage(bottomStrip, x, y + crd.Height, crd.Width, bottomStrip.Height)
         Next
     End Sub
 
