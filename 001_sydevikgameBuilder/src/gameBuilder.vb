@@ -93,14 +93,12 @@ Public Class gameBuilder
         ' Column 0 starts at x=31, just right of the 30-wide X button at x=1. If Width is 150,
         ' column 1 starts at 31+10+150=191. Rows step by one card height plus a 5-pixel top
         ' margin.
-        Dim p As Point = New Point(31 + 10 * clm + c.Width * clm, c.Height * i + 5)
-        Return p
+        Return New Point(31 + 10 * clm + c.Width * clm, c.Height * i + 5)
     End Function
 
 
     Protected Function computeLocation(ByVal b As Button, ByVal cv As dataEntry, ByVal i As Integer) As Point
-        Dim p As Point = New Point(1, cv.Height * i + 5)
-        Return p
+        Return New Point(1, cv.Height * i + 5)
     End Function
 
 

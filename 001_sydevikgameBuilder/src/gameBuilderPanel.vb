@@ -9,7 +9,7 @@ Public Class gameBuilderPanel
         ' wywołanie wymagane przez naszym projektantem.
         InitializeComponent()
 
-        ' Tutaj należy dodać wszelkie kody inicjuj¹ce po wywo³aniu metody InitializeComponent.
+        ' Tutaj należy dodać wszelkie kody inicjujące po wywołaniu metody InitializeComponent.
 
     End Sub
     ''' <summary>
@@ -75,39 +75,37 @@ Public Class gameBuilderPanel
     End Sub
 
     Private Sub delCard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim id As Button = CType(sender, Button)
+        Dim b As Button = CType(sender, Button)
 
-        PItems.Controls.Remove(m_items1(id.Tag))
-        PItems.Controls.Remove(m_items2(id.Tag))
-        m_items1(id.Tag).Dispose()
-        m_items2(id.Tag).Dispose()
+        PItems.Controls.Remove(m_items1(b.Tag))
+        PItems.Controls.Remove(m_items2(b.Tag))
+        m_items1(b.Tag).Dispose()
+        m_items2(b.Tag).Dispose()
 
-        m_items1.RemoveAt(id.Tag)
-        m_items2.RemoveAt(id.Tag)
+        m_items1.RemoveAt(b.Tag)
+        m_items2.RemoveAt(b.Tag)
 
-        PItems.Controls.Remove(id)
-        id.Dispose()
+        PItems.Controls.Remove(b)
+        b.Dispose()
 
         resetItems()
     End Sub
     Protected Function computeLocation(ByVal c As dataEntry, ByVal i As Integer, ByVal clm As Integer) As Point
         ' Column 0 starts at x=31, column 1 one card width plus 10 further right; with Width 150
         ' and Height 60, row 2 column 1 lands at (191, 125).
-        Dim p As Point = New Point(31 + 10 * clm + c.Width * clm, c.Height * i + 5)
-        Return p
+        Return New Point(31 + 10 * clm + c.Width * clm, c.Height * i + 5)
     End Function
     Protected Function computeLocation(ByVal b As Button, ByVal cv As dataEntry, ByVal i As Integer) As Point
-        Dim p As Point = New Point(1, cv.Height * i + 5)
-        Return p
+        Return New Point(1, cv.Height * i + 5)
     End Function
     Public Sub saveCardDeck()
-        'pobranie i ew wyœwietlenie okienka 'zapisz plik'
+        'pobranie i ew wyświetlenie okienka 'zapisz plik'
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
             'uzyskanie strumienia saveFileDialog1.openFile
 
-            Using hdd As IO.Stream = SaveFileDialog1.OpenFile()
-                If Not (hdd Is Nothing) Then
+            Using io As IO.Stream = SaveFileDialog1.OpenFile()
+                If io IsNot Nothing Then
 
                     'utworzenie cardDataCollection
 
@@ -140,7 +138,7 @@ Public Class gameBuilderPanel
 
                     'użycie BinaryFormatter, żeby serializować cardDataCollection do strumienia
                     Dim formatter As New BinaryFormatter()
-                    formatter.Serialize(hdd, cdc)
+                    formatter.Serialize(io, cdc)
 
                 End If
             End Using
@@ -155,11 +153,11 @@ Public Class gameBuilderPanel
             ' with the same picture on both cards.
             clearAllItems()
             Dim ed1, ed2 As dataEntry
-            For Each i As String In OpenFileDialog1.FileNames
+            For Each fn As String In OpenFileDialog1.FileNames
                 ed1 = New dataEntry()
                 ed2 = New dataEntry()
-                ed1.uploadPicture(i)
-                ed2.uploadPicture(i)
+                ed1.uploadPicture(fn)
+                ed2.uploadPicture(fn)
                 m_items1.Add(ed1)
                 m_items2.Add(ed2)
             Next
