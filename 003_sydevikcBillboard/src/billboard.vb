@@ -48,7 +48,7 @@ Partial Public Class billboardHTML
         ' A value outside these cases returns an empty Size of 0 by 0.
         Select Case boardSize
             Case boardSizes.s468x60
-                Return New system.drawing.Size(468, 60)
+                Return New Size(468, 60)
             Case boardSizes.s60x60
                 Return New Size(60, 60)
         End Select
@@ -57,8 +57,8 @@ Partial Public Class billboardHTML
     Protected Sub writeFile()
         ' The file goes in the current working directory and is named after the control, so
         ' two controls with the same Name share one file.
-        m_savedData = Environment.CurrentDirectory & "\" & Me.Name & "_bb.html"
-        Dim sw As New System.IO.StreamWriter(m_savedData)
+        m_savedFile = Environment.CurrentDirectory & "\" & Me.Name & "_bb.html"
+        Dim sw As New System.IO.StreamWriter(m_savedFile)
         Dim bodyStr As String
         bodyStr = "<body scroll=""NO"" leftmargin=""0"" rightmargin=""0"" marginwidth=""0"" marginheight=""0"" bottommargin=""0"" topmargin=""0"">"
         sw.Write("<!DOCTYPE HTML PUBLIC ""-//W3C//DTD HTML 4.01 Transitional//EN"">" & vbCrLf & _
@@ -70,29 +70,22 @@ Partial Public Class billboardHTML
         sw.Close()
     End Sub
     Public Sub refreshBillboard()
-        ' m_savedData is set only by writeFile, so this needs an earlier setData call whose
+        ' m_savedFile is set only by writeFile, so this needs an earlier setData call whose
         ' size matched.
-        Me.AxWebBrowser1.Navigate(m_savedData)
+        Me.AxWebBrowser1.Navigate(m_savedFile)
     End Sub
     '<summary>
     'checks that the internet can be reached
     '</summary>
     Public Shared Function isConnected() As Boolean
-        Dim b1 As Boolean = False
         Dim myHttpWebRequest As HttpWebRequest
         Dim myHttpWebResponse As HttpWebResponse
         Try
             myHttpWebRequest = CType(HttpWebRequest.Create("http://www.cnn.com"), HttpWebRequest)
             myHttpWebResponse = CType(myHttpWebRequest.GetResponse(), HttpWebResponse)
-            If myHttpWebResponse.StatusCode = HttpStatusCode.OK Then
-                b1 = True
-            Else
-                b1 = False
-            End If
-            Return b1
+            Return myHttpWebResponse.StatusCode = HttpStatusCode.OK
         Catch ex As Exception
-            b1 = False
-            Return b1
+            Return False
         Finally
             ' Finally runs after the Return, so the response is closed on both paths; it stays
             ' Nothing if GetResponse threw.
@@ -103,7 +96,7 @@ Partial Public Class billboardHTML
         End Try
     End Function
     Protected m_myData As String
-    Protected m_savedData As String
+    Protected m_savedFile As String
     Protected m_size As boardSizes
 End Class
 <System.Serializable(), XmlInclude(GetType(BillboardData))> Public Class BillboardMng

@@ -6,9 +6,9 @@ Public Class billboardTests
     Protected Class shownBillboard
         Inherits billboardHTML
 
-        Public ReadOnly Property savedData() As String
+        Public ReadOnly Property savedFile() As String
             Get
-                Return m_savedData
+                Return m_savedFile
             End Get
         End Property
     End Class
@@ -19,11 +19,11 @@ Public Class billboardTests
             board.Name = "bbTest" & Guid.NewGuid().ToString("N")
             board.billboardSize = boardSizes.s60x60
             board.setData("<b>Big</b> sale", boardSizes.s468x60)
-            Assert.Null(board.savedData)
+            Assert.Null(board.savedFile)
             board.setData("<b>Big</b> sale &amp; more", boardSizes.s60x60)
-            Assert.Contains("<b>Big</b> sale &amp; more", File.ReadAllText(board.savedData))
+            Assert.Contains("<b>Big</b> sale &amp; more", File.ReadAllText(board.savedFile))
             Assert.Equal("Big sale & more", board.AxWebBrowser1.Text)
-            File.Delete(board.savedData)
+            File.Delete(board.savedFile)
         End Using
     End Sub
 
