@@ -92,7 +92,7 @@ Partial Public Class memoryBoard
 
 #Region "players turns"
 
-    'set isAvaialble=true to get only those cards that were not revealed
+    'set onlyNonRevealed=true to get only those cards that were not revealed
     Default Public ReadOnly Property cards(ByVal onlyNonRevealed As Boolean) As Card()
         Get
             Dim li As ArrayList = New ArrayList()
