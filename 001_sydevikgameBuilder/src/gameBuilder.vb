@@ -39,8 +39,8 @@ Public Class gameBuilder
     End Sub
 
     Protected Sub resetItems()
-        ' What the last rebuild showed and the lists no longer hold (its X buttons, cards a
-        ' picture batch replaced) is disposed; the listed cards are added again below.
+        ' What the last rebuild showed and the lists no longer hold (its X buttons, a deleted
+        ' pair, cards a picture batch replaced) is disposed; the listed cards are added again below.
         For Each old As Control In New ArrayList(PItems.Controls)
             If Not m_items1.Contains(old) AndAlso Not m_items2.Contains(old) Then
                 old.Dispose()
@@ -76,16 +76,10 @@ Public Class gameBuilder
 
     Private Sub delCard_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim b As System.Windows.Forms.Button = CType(sender, System.Windows.Forms.Button)
-        PItems.Controls.Remove(m_items1(b.Tag))
-        PItems.Controls.Remove(m_items2(b.Tag))
-        m_items1(b.Tag).Dispose()
-        m_items2(b.Tag).Dispose()
-        ' Tag is the index given by the last rebuild, and resetItems below renumbers the
-        ' remaining pairs.
+        ' Tag is the index given by the last rebuild, and resetItems below disposes the pair and
+        ' this button, which the lists no longer hold, and renumbers the remaining pairs.
         m_items1.RemoveAt(b.Tag)
         m_items2.RemoveAt(b.Tag)
-        PItems.Controls.Remove(b)
-        b.Dispose()
         Me.resetItems()
     End Sub
 

@@ -33,8 +33,8 @@ Public Class gameBuilderPanel
         m_items2.Clear()
     End Sub
     Protected Sub resetItems()
-        ' What the last rebuild showed and the lists no longer hold (its X buttons, cards a
-        ' picture batch replaced) is disposed; the listed cards are added again below.
+        ' What the last rebuild showed and the lists no longer hold (its X buttons, a deleted
+        ' pair, cards a picture batch replaced) is disposed; the listed cards are added again below.
         For Each old As Control In New ArrayList(PItems.Controls)
             If Not m_items1.Contains(old) AndAlso Not m_items2.Contains(old) Then
                 old.Dispose()
@@ -77,16 +77,9 @@ Public Class gameBuilderPanel
     Private Sub delCard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim b As Button = CType(sender, Button)
 
-        PItems.Controls.Remove(m_items1(b.Tag))
-        PItems.Controls.Remove(m_items2(b.Tag))
-        m_items1(b.Tag).Dispose()
-        m_items2(b.Tag).Dispose()
 
         m_items1.RemoveAt(b.Tag)
         m_items2.RemoveAt(b.Tag)
-
-        PItems.Controls.Remove(b)
-        b.Dispose()
 
         resetItems()
     End Sub
