@@ -14,6 +14,10 @@ Public Class dialogAnswer
     Public Sub New(ByVal text As String, Optional ByVal fill As Action(Of Form) = Nothing)
         m_text = text
         m_fill = fill
+        ' Mono's file dialogs start in the folder they remember (in .mono/mwf_config), or on the
+        ' Desktop when that folder is gone, and a missing Desktop is reported in a message box that
+        ' nothing answers; so they start in the temp folder, where the tests keep their files.
+        GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig").GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", Path.GetTempPath()})
         m_timer.Interval = 100
         AddHandler m_timer.Tick, AddressOf answer
         m_timer.Start()
